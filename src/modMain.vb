@@ -255,7 +255,7 @@ Module modMain
                     UpByte = UpByte + TempArray2(5)
 
                     If DebugMode = True Then
-                        NewDebug("TempArray(" & CStr(i) & "): " & TempArray(i) & vbCrLf & "Download: " & TempArray2(9) & " Upload: " & TempArray2(8))
+                        NewDebug("TempArray(" & CStr(i) & "): " & TempArray(i) & vbCrLf & "Download: " & TempArray2(6) & " Upload: " & TempArray2(5))
                     End If
                 Next
             End If
