@@ -73,6 +73,11 @@ Friend Module Harness
         GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(target, New Object() {EventArgs.Empty})
     End Sub
 
+    Friend Sub StartMonitoring(ByVal url As String)
+        Window.txtURL.Text = url
+        Window.btnStartStop.PerformClick()
+    End Sub
+
     ''' <summary>
     ''' Writes the stand-in's torrent list, one "name down up" a line.
     ''' </summary>

@@ -1,10 +1,5 @@
 Public Class JobTests
 
-    Private Sub StartMonitoring(ByVal url As String)
-        Window.txtURL.Text = url
-        Window.btnStartStop.PerformClick()
-    End Sub
-
     <Fact>
     Public Sub Start_ShowsTitleAndReadyAndUpgradesSettingsOnce()
         OnUI(Sub()
