@@ -15,7 +15,7 @@ Public Class frmMain
         If Me.txtURL.Text <> "" Then Me.btnStartStop.Select()
         Me.tmrDelay.Interval = Me.NumericUpDown.Value * 1000
 
-        If My.Application.CommandLineArgs.Contains("-options") Then btnOptions.PerformClick()
+        If My.Application.CommandLineArgs.Contains("-options") Then btnOptions_Click(btnOptions, EventArgs.Empty)
         If My.Application.CommandLineArgs.Contains("-start") Then StartStop()
         If My.Application.CommandLineArgs.Contains("-minimize") Then Me.WindowState = FormWindowState.Minimized
     End Sub

@@ -23,7 +23,7 @@ Module modMain
     Private UnitUp As String = ""
 
     Private MyIcon As Icon = My.Resources.icon_uT
-    Private Declare Function FlashWindow Lib "user32" (ByVal hwnd As IntPtr, ByVal bInvert As Long) As Long
+    Private Declare Function FlashWindow Lib "user32" (ByVal hwnd As IntPtr, ByVal bInvert As Integer) As Integer
 
     '----------------------------------------------------------------------
     '----------------------------------------------------------------------
@@ -91,14 +91,6 @@ Module modMain
                 NewStatus("URL does not appear to be µTorrent HTML WebUI.", True)
                 Exit Sub
             End If
-        Catch ex As Exception
-            ' Any failure while fetching or checking the page ends monitoring. StartStop runs
-            ' before NewStatus because StartStop writes "Ready" unless the status already starts
-            ' with "Error:", and NewStatus must have the last word.
-            StartStop()
-            NewStatus(ex.Message.Replace("URI", "URL"), True)
-            Exit Sub
-        End Try
 
         '----------------------------------------------------------------------
 
@@ -166,10 +158,10 @@ Module modMain
             ' str_U is "3.0 kB/s up".
             str_U = line.Substring(line.IndexOf("(") + 1, line.IndexOf(")") - line.IndexOf("(") - 1)
 
-            ' The number is the text before the first space. CDec reads it using the current
-            ' culture's decimal separator.
-            val_D = CDec(str_D.Substring(0, str_D.IndexOf(" ")))
-            val_U = CDec(str_U.Substring(0, str_U.IndexOf(" ")))
+            ' The number is the text before the first space. The page writes a dot as the decimal
+            ' separator, whatever the culture here.
+            val_D = Decimal.Parse(str_D.Substring(0, str_D.IndexOf(" ")), Globalization.CultureInfo.InvariantCulture)
+            val_U = Decimal.Parse(str_U.Substring(0, str_U.IndexOf(" ")), Globalization.CultureInfo.InvariantCulture)
 
             If DebugMode = True Then
                 NewDebug("D: [" & CStr(val_D) & "] / U: [" & CStr(val_U) & "]", False)
@@ -182,6 +174,8 @@ Module modMain
             Dim sep As String = str_D.Substring(str_D.IndexOf(" ") + 1, 1)
 
             Select Case sep
+                Case "B"
+                    DownByte = val_D
                 Case "k"
                     ' The Decimal product is rounded to a whole number when stored in the Long.
                     DownByte = val_D * 1024
@@ -196,6 +190,8 @@ Module modMain
             sep = str_U.Substring(str_U.IndexOf(" ") + 1, 1)
 
             Select Case sep
+                Case "B"
+                    UpByte = val_U
                 Case "k"
                     UpByte = val_U * 1024
                 Case "M"
@@ -261,6 +257,14 @@ Module modMain
             End If
 
         End If
+        Catch ex As Exception
+            ' Any failure while fetching, checking or parsing the page ends monitoring. StartStop
+            ' runs before NewStatus because StartStop writes "Ready" unless the status already
+            ' starts with "Error:", and NewStatus must have the last word.
+            StartStop()
+            NewStatus(ex.Message.Replace("URI", "URL"), True)
+            Exit Sub
+        End Try
 
         '----------------------------------------------------------------------
         '----------------------------------------------------------------------
@@ -484,8 +488,8 @@ Module modMain
 
             ' Next excludes its upper bound, so down ranges from 61.0 to 98.8 and up from 18.0 to
             ' 21.8.
-            SpeedDown = CDec(myRandom.Next(61, 99) & "." & myRandom.Next(0, 9))
-            SpeedUp = CDec(myRandom.Next(18, 22) & "." & myRandom.Next(0, 9))
+            SpeedDown = Decimal.Parse(myRandom.Next(61, 99) & "." & myRandom.Next(0, 9), Globalization.CultureInfo.InvariantCulture)
+            SpeedUp = Decimal.Parse(myRandom.Next(18, 22) & "." & myRandom.Next(0, 9), Globalization.CultureInfo.InvariantCulture)
 
             UnitDown = "k"
             UnitUp = "k"

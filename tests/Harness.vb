@@ -55,6 +55,7 @@ Friend Module Harness
         If Monitoring Then StartStop()
         If BarMode Then tSpeed.My.MyProject.Forms.frmBar.Close()
         DebugMode = False
+        Thread.CurrentThread.CurrentCulture = Globalization.CultureInfo.InvariantCulture
         MyTitle = FirstTitle
         tSpeed.My.MyProject.Forms.frmMain = Nothing
         Window.Show()

@@ -23,6 +23,11 @@ Public Class JobTests
                  Assert.StartsWith("Last update: ", Window.lblStatus.Text)
                  Assert.True(Window.tmrDelay.Enabled)
                  Assert.Equal(2000, Window.tmrDelay.Interval)
+
+                 Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+                 WriteList("Film 12800 3072")
+                 RefreshData()
+                 Assert.Equal("D:12,5 k U:3 k - " & MyTitle, Window.Text)
              End Sub)
     End Sub
 
@@ -66,6 +71,20 @@ Public Class JobTests
                  StartMonitoring(WebUIBase & "gui/token.html")
                  Assert.False(Monitoring)
                  Assert.Equal("Error: URL does not appear to be Azureus HTML WebUI.", Window.lblStatus.Text)
+
+                 Using bare As New Net.HttpListener
+                     bare.Prefixes.Add(WebUIBase & "bare/")
+                     bare.Start()
+                     bare.BeginGetContext(Sub(result)
+                                              Dim context As Net.HttpListenerContext = bare.EndGetContext(result)
+                                              Dim page() As Byte = Text.Encoding.UTF8.GetBytes("<title>Azureus HTML WebUI</title>")
+                                              context.Response.OutputStream.Write(page, 0, page.Length)
+                                              context.Response.Close()
+                                          End Sub, Nothing)
+                     StartMonitoring(WebUIBase & "bare/")
+                 End Using
+                 Assert.False(Monitoring)
+                 Assert.StartsWith("Error: ", Window.lblStatus.Text)
              End Sub)
     End Sub
 
@@ -102,9 +121,12 @@ Public Class JobTests
         OnUI(Sub()
                  WriteList("Film 10240 3072")
                  StartMonitoring(WebUIBase)
+                 tSpeed.My.MySettings.Default.BarPosition = New Point(30, 40)
                  DoubleClick(Window)
                  Application.DoEvents()
                  Dim bar As frmBar = tSpeed.My.MyProject.Forms.frmBar
+                 Assert.Equal(New Point(30, 40), bar.Location)
+                 Assert.Equal(New Point(30, 40), tSpeed.My.MySettings.Default.BarPosition)
                  Assert.True(BarMode)
                  Assert.False(Window.Visible)
                  Assert.Equal("D:10 k U:3 k", bar.lblBar.Text)
@@ -155,6 +177,9 @@ Public Class JobTests
                  Assert.Equal("http://192.168.1.20:6886/", Window.txtURL.Text)
                  Assert.True(Monitoring)
                  Assert.False(Window.tmrDelay.Enabled)
+                 Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+                 Window.cmbScreenshot.SelectedIndex = 2
+                 Assert.Matches("^D:\d\d,\d k U:\d\d,\d k - AllaNo tSpeed$", Window.Text)
 
                  Window.cmbScreenshot.SelectedIndex = 0
                  Assert.False(Monitoring)
