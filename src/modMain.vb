@@ -107,7 +107,7 @@ Module modMain
             Dim val_U As Decimal = 0
             Dim val_D As Decimal = 0
 
-            Dim line As String, start As Integer, length As Integer
+            Dim line As String, start As Integer, last As Integer
 
             '----------------------------------------------------------------------
             '----------------------------------------------------------------------
@@ -116,10 +116,10 @@ Module modMain
             start = data.IndexOf("<span class=totals>")
 
             'We take everything from start until the next "up"
-            length = data.IndexOf("up", start) + 2
-            ' length holds an end index, not a length. For example, with start 100 and "up" found
-            ' at 180, length is 182, and the 82 characters through "up" are taken.
-            line = data.Substring(start, length - start)
+            last = data.IndexOf("up", start) + 2
+            ' For example, with start 100 and "up" found at 180, last is 182, and the 82
+            ' characters through "up" are taken.
+            line = data.Substring(start, last - start)
 
             '--------------------------------------------------
 
@@ -171,9 +171,9 @@ Module modMain
             '----------------------------------------------------------------------
             '----------------------------------------------------------------------
 
-            Dim sep As String = str_D.Substring(str_D.IndexOf(" ") + 1, 1)
+            Dim unit As String = str_D.Substring(str_D.IndexOf(" ") + 1, 1)
 
-            Select Case sep
+            Select Case unit
                 Case "B"
                     DownByte = val_D
                 Case "k"
@@ -187,9 +187,9 @@ Module modMain
                     DownByte = val_D * 1024 * 1024 * 1024 * 1024
             End Select
 
-            sep = str_U.Substring(str_U.IndexOf(" ") + 1, 1)
+            unit = str_U.Substring(str_U.IndexOf(" ") + 1, 1)
 
-            Select Case sep
+            Select Case unit
                 Case "B"
                     UpByte = val_U
                 Case "k"
