@@ -11,7 +11,7 @@ Module modMain
     Public Monitoring As Boolean = False
     Public BarMode As Boolean = False
 
-    Public MyTitle As String = My.Application.Info.CompanyName & " " & My.Application.Info.ProductName & " v" & CStr(My.Application.Info.Version.Major) & "." & CStr(My.Application.Info.Version.Minor) & "." & CStr(My.Application.Info.Version.Build)
+    Public MyTitle As String = My.Application.Info.CompanyName & " " & My.Application.Info.ProductName & " v" & My.Application.Info.Version.Major & "." & My.Application.Info.Version.Minor & "." & My.Application.Info.Version.Build
 
     ''' <summary>
     ''' Values are rounded to one decimal in the unit held by UnitDown and UnitUp, not in bytes.
@@ -164,7 +164,7 @@ Module modMain
             val_U = Decimal.Parse(str_U.Substring(0, str_U.IndexOf(" ")), Globalization.CultureInfo.InvariantCulture)
 
             If DebugMode = True Then
-                NewDebug("D: [" & CStr(val_D) & "] / U: [" & CStr(val_U) & "]", False)
+                NewDebug("D: [" & val_D & "] / U: [" & val_U & "]", False)
             End If
 
             '----------------------------------------------------------------------
@@ -203,7 +203,7 @@ Module modMain
             End Select
 
             If DebugMode = True Then
-                NewDebug("Bytes: D: [" & CStr(DownByte) & "] / U: [" & CStr(UpByte) & "]", False)
+                NewDebug("Bytes: D: [" & DownByte & "] / U: [" & UpByte & "]", False)
             End If
 
             '----------------------------------------------------------------------
@@ -251,7 +251,7 @@ Module modMain
                     UpByte = UpByte + TempArray2(5)
 
                     If DebugMode = True Then
-                        NewDebug("TempArray(" & CStr(i) & "): " & TempArray(i) & vbCrLf & "Download: " & TempArray2(6) & " Upload: " & TempArray2(5))
+                        NewDebug("TempArray(" & i & "): " & TempArray(i) & vbCrLf & "Download: " & TempArray2(6) & " Upload: " & TempArray2(5))
                     End If
                 Next
             End If
@@ -334,7 +334,7 @@ Module modMain
 
             frmMain.Text = Style & " - " & MyTitle
             frmMain.Icon = MyIcon
-            NewStatus("Last update: " & TimeString & " Next update in: " & CStr(frmMain.NumericUpDown.Value) & " seconds")
+            NewStatus("Last update: " & TimeString & " Next update in: " & frmMain.NumericUpDown.Value & " seconds")
 
         Else
 
@@ -474,7 +474,7 @@ Module modMain
 
                 MyIcon = My.Resources.icon_uT
 
-                frmMain.txtURL.Text = "http://192.168.1.20:" & CStr(myRandom.Next(10000, 60000)) & "/gui/"
+                frmMain.txtURL.Text = "http://192.168.1.20:" & myRandom.Next(10000, 60000) & "/gui/"
 
         End Select
 
@@ -518,9 +518,7 @@ Module modMain
         myRS = myWRS.GetResponseStream()
         myRD = New IO.StreamReader(myRS)
 
-        Dim myPageHTML As String = myRD.ReadToEnd()
-
-        GetPage = myPageHTML
+        GetPage = myRD.ReadToEnd()
 
         myRD.Close()
         myRS.Close()
