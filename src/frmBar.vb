@@ -38,7 +38,7 @@ Public Class frmBar
     Private Sub frmBar_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
         Dim g As Graphics = e.Graphics
         ' Create a new pen.
-        Dim vPen As New Pen(Color.FromArgb(255, 0, 0, 0), 1)
+        Dim vPen As New Pen(Color.Black, 1)
         ' Draw a rectangle to the screen.
 
         g.DrawRectangle(vPen, 0, 0, Me.Width - vPen.Width, Me.Height - vPen.Width)
